@@ -1,0 +1,3 @@
+Public Class frmreport
+
+End Class
