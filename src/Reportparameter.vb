@@ -1,5 +1,5 @@
 'A parameter line of an SQL file: #Parametername;Parameterbezeichnung;Parametertype;ParameterDefault
-'(a Table's default holds its choices split by ';'). A line with fewer fields throws.
+'(a Table's default holds its choices split by ';'). A line with fewer fields throws (fields(3) is out of range).
 Public Class Reportparameter
     Public Parametername As String
     Public Parameterbezeichnung As String
@@ -8,7 +8,6 @@ Public Class Reportparameter
 
     Public Sub New(line As String)
         Dim fields() As String = line.Substring(1).Split(";".ToCharArray, 4)
-        If fields.Length < 4 Then Throw New ArgumentException("Parameterzeile unvollständig: " & line)
         Parametername = fields(0)
         Parameterbezeichnung = fields(1)
         Parametertype = fields(2)
