@@ -4,25 +4,15 @@ Namespace PropertyGridEx
     Public Class PropertyGridEx
         Inherits PropertyGrid
 
-        Private _ShowCustomProperties As Boolean
-
         Public ReadOnly Property Item As New CustomPropertyCollection
+        Public Property ShowCustomProperties As Boolean
         Public Property AutoSizeProperties As Boolean
         Public Property DocCommentImage As Image
         Public ReadOnly Property DocCommentTitle As New Label
         Public ReadOnly Property DocCommentDescription As New Label
         Public ReadOnly Property ToolStrip As New ToolStrip
 
-        Public Property ShowCustomProperties As Boolean
-            Get
-                Return _ShowCustomProperties
-            End Get
-            Set(value As Boolean)
-                _ShowCustomProperties = value
-                If value Then SelectedObject = Item
-            End Set
-        End Property
-
+        'With ShowCustomProperties set, Refresh shows the Item collection anew.
         Public Overrides Sub Refresh()
             If ShowCustomProperties Then SelectedObject = Item
             MyBase.Refresh()
