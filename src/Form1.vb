@@ -44,9 +44,9 @@ Public Class Form1
         'Parameter aus SQL-Datei holen
         Dim Line As String
 
-        FileOpen(1, sqlfilename, OpenMode.Input)
         ParameterColleation.Clear()
         Try
+            FileOpen(1, sqlfilename, OpenMode.Input)
             Do While Not EOF(1)
                 Input(1, Line)
                 Try
@@ -125,8 +125,11 @@ Public Class Form1
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If check_MySQL() Then
             Me.Cursor = Cursors.WaitCursor
-            Show_Report()
-            Me.Cursor = Cursors.Default
+            Try
+                Show_Report()
+            Finally
+                Me.Cursor = Cursors.Default
+            End Try
         Else
             MsgBox("MySQL konnte nicht gestartet werden.")
         End If
@@ -184,6 +187,7 @@ Public Class Form1
         Dim pdfFile As String
 
         Dim rpt As New FastReport.Report
+        If reportfilename = "" Then Exit Sub
         If Not System.IO.File.Exists(reportfilename) Then
             Dim altereportfilenamemsg As String = reportfilename
             reportfilename = My.Settings.ReportDir
@@ -213,6 +217,7 @@ Public Class Form1
         str.Close()
         fs.Close()
 
+        Dim MysqlCommand As New MySql.Data.MySqlClient.MySqlCommand
         For i As Integer = 1 To ParameterColleation.Count
             Dim reppara As Reportparameter
             reppara = ParameterColleation.Item(i)
@@ -227,10 +232,11 @@ Public Class Form1
 
             Else
                 rpt.SetParameterValue(reppara.Parameterbezeichnung, Properties.Item(i - 1).Value.ToString)
-                pdfFile = paramer & "_" & pdfFile
+                pdfFile = paramer.Replace("/", "_").Replace("\", "_") & "_" & pdfFile
 
             End If
-            sqlstr = sqlstr.Replace(reppara.Parametername, paramer)
+            sqlstr = sqlstr.Replace("'" & reppara.Parametername & "'", reppara.Parametername)
+            MysqlCommand.Parameters.AddWithValue(reppara.Parametername, paramer)
         Next
 
         pdfFile = My.Settings.ExportPath & pdfFile & ".pdf"
@@ -243,29 +249,30 @@ Public Class Form1
         mysqlConn.Open()
 
         Dim MysqlTest As New MySql.Data.MySqlClient.MySqlDataAdapter("", mysqlConn)
-        Dim MysqlCommand As New MySql.Data.MySqlClient.MySqlCommand
 
         MysqlCommand.Connection = mysqlConn
         MysqlCommand.CommandType = CommandType.Text
 
         Dim ZaehlerStaZ As Integer = 0
-        If sqlarr.Length > 1 Then
-            For i As Integer = 0 To sqlarr.Length - 1
-                If sqlarr(i).ToString.Length > 10 Then
-                    MysqlCommand.CommandText = sqlarr(i)
-                    MysqlTest.SelectCommand = MysqlCommand
-                    ZaehlerStaZ = ZaehlerStaZ + 1
-                    MysqlTest.Fill(MeinDataSet, "Daten_" & ZaehlerStaZ.ToString)
-                End If
-            Next
-        Else
-            MysqlCommand.CommandText = sqlstr
-            MysqlTest.SelectCommand = MysqlCommand
-            MysqlTest.Fill(MeinDataSet, "Daten")
-        End If
-
-        MysqlCommand.Dispose()
-        mysqlConn.Close()
+        Try
+            If sqlarr.Length > 1 Then
+                For i As Integer = 0 To sqlarr.Length - 1
+                    If sqlarr(i).ToString.Length > 10 Then
+                        MysqlCommand.CommandText = sqlarr(i)
+                        MysqlTest.SelectCommand = MysqlCommand
+                        ZaehlerStaZ = ZaehlerStaZ + 1
+                        MysqlTest.Fill(MeinDataSet, "Daten_" & ZaehlerStaZ.ToString)
+                    End If
+                Next
+            Else
+                MysqlCommand.CommandText = sqlstr
+                MysqlTest.SelectCommand = MysqlCommand
+                MysqlTest.Fill(MeinDataSet, "Daten")
+            End If
+        Finally
+            MysqlCommand.Dispose()
+            mysqlConn.Close()
+        End Try
 
 
         rpt.RegisterData(MeinDataSet)

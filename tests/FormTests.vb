@@ -80,7 +80,10 @@ Public Class FormTests
 
     <Fact>
     Public Sub Aufbereiten_fills_the_parameters_into_the_SQL_and_previews_the_rows()
-        Dim f As Form1 = Open(0)
+        Dim f As Form1 = Open()
+        f.Button1.PerformClick()
+        Assert.Equal("", f.PreviewControl1.Text)
+        f.Treereport.SelectedNode = f.Treereport.Nodes(0).Nodes(0)
         f.Button1.PerformClick()
         Assert.Contains("[Daten]", f.PreviewControl1.Text)
         Assert.Contains("Bauer KG | ", f.PreviewControl1.Text)
@@ -92,6 +95,13 @@ Public Class FormTests
         f.Button1.PerformClick()
         Assert.Contains(String.Join(Environment.NewLine, "[Daten_1]", "id | name", "1 | Albers GmbH", "3 | Claasen AG"), f.PreviewControl1.Text)
         Assert.Contains(String.Join(Environment.NewLine, "[Daten_2]", "Kunde | Summe", "Albers GmbH | 1610,00"), f.PreviewControl1.Text)
+        'A text value with a quote goes to the SQL as a value.
+        Dim sql As String = Path.Combine(FolderWith("SQL/umsatz.sql", "SQLDir"), "umsatz.sql")
+        File.WriteAllText(sql, File.ReadAllText(sql).Replace("ORDER BY", "AND k.name <> '@titel' ORDER BY"))
+        f.Treereport.SelectedNode = f.Treereport.Nodes(0).Nodes(0)
+        f.Properties.Item(3).Value = "Kunde's Liste"
+        f.Button1.PerformClick()
+        Assert.Contains("Albers GmbH", f.PreviewControl1.Text)
     End Sub
 
     <Fact>
@@ -126,8 +136,9 @@ Public Class FormTests
     Public Sub Export_writes_the_rows_to_a_PDF_named_from_the_parameters()
         Dim f As Form1 = Open(0)
         f.CheckBox4.Checked = True
+        f.Properties.Item(3).Value = "Q1/2026"
         f.Button1.PerformClick()
-        Dim pdf As String = String.Format("Export/Umsatzliste_0_{0}-12-31_{0}-01-01_umsatz.frx.pdf", thisYear)
+        Dim pdf As String = String.Format("Export/Q1_2026_0_{0}-12-31_{0}-01-01_umsatz.frx.pdf", thisYear)
         Dim text As Process = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.Contains("Claasen AG", text.StandardOutput.ReadToEnd())
         File.Delete(pdf)
