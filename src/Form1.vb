@@ -3,7 +3,7 @@ Public Class Form1
     Dim reportfilename As String
 
     Dim ReportCollection As New Collection
-    Dim ParameterColleation As New Collection
+    Dim ParameterCollection As New Collection
 
     Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BeendenToolStripMenuItem.Click
         Me.Close()
@@ -44,14 +44,14 @@ Public Class Form1
         'Parameter aus SQL-Datei holen
         Dim Line As String
 
-        ParameterColleation.Clear()
+        ParameterCollection.Clear()
         Try
             FileOpen(1, sqlfilename, OpenMode.Input)
             Do While Not EOF(1)
                 Input(1, Line)
                 Try
                     If Strings.Left(Line, 1) = "#" Then
-                        ParameterColleation.Add(New Reportparameter(Line))
+                        ParameterCollection.Add(New Reportparameter(Line))
                     End If
                 Catch ex As Exception
                 End Try
@@ -66,12 +66,12 @@ Public Class Form1
         Properties.ShowCustomProperties = True
         Properties.Item.Clear()
 
-        If ParameterColleation.Count > 0 Then
+        If ParameterCollection.Count > 0 Then
             'Properties füllen
 
-            For d As Integer = 1 To ParameterColleation.Count
+            For d As Integer = 1 To ParameterCollection.Count
                 Dim reppara As Reportparameter
-                reppara = ParameterColleation.Item(d)
+                reppara = ParameterCollection.Item(d)
                 If reppara.Parametertype = "Table" Then
                     Dim items() As String = reppara.ParameterDefault.ToString.Split(";")
 
@@ -189,12 +189,12 @@ Public Class Form1
         Dim rpt As New FastReport.Report
         If reportfilename = "" Then Exit Sub
         If Not System.IO.File.Exists(reportfilename) Then
-            Dim altereportfilenamemsg As String = reportfilename
+            Dim altereportfilename As String = reportfilename
             reportfilename = My.Settings.ReportDir
             If Strings.Right(reportfilename, 1) <> "\" Then reportfilename = reportfilename & "\"
             reportfilename = reportfilename & "empty.frx"
-            FileCopy(reportfilename, altereportfilenamemsg)
-            reportfilename = altereportfilenamemsg
+            FileCopy(reportfilename, altereportfilename)
+            reportfilename = altereportfilename
         End If
 
         pdfFile = System.IO.Path.GetFileName(reportfilename)
@@ -218,25 +218,25 @@ Public Class Form1
         fs.Close()
 
         Dim MysqlCommand As New MySql.Data.MySqlClient.MySqlCommand
-        For i As Integer = 1 To ParameterColleation.Count
+        For i As Integer = 1 To ParameterCollection.Count
             Dim reppara As Reportparameter
-            reppara = ParameterColleation.Item(i)
-            Dim paramer As String
+            reppara = ParameterCollection.Item(i)
+            Dim paramvalue As String
 
-            paramer = Properties.Item(i - 1).Value
+            paramvalue = Properties.Item(i - 1).Value
             If reppara.Parametertype = "datetime" Then
-                Dim adate As Date = paramer
-                paramer = adate.ToString("yyyy-MM-dd")
+                Dim adate As Date = paramvalue
+                paramvalue = adate.ToString("yyyy-MM-dd")
                 rpt.SetParameterValue(reppara.Parameterbezeichnung, adate.ToString("dd.MM.yyyy"))
-                pdfFile = paramer & "_" & pdfFile
+                pdfFile = paramvalue & "_" & pdfFile
 
             Else
                 rpt.SetParameterValue(reppara.Parameterbezeichnung, Properties.Item(i - 1).Value.ToString)
-                pdfFile = paramer.Replace("/", "_").Replace("\", "_") & "_" & pdfFile
+                pdfFile = paramvalue.Replace("/", "_").Replace("\", "_") & "_" & pdfFile
 
             End If
             sqlstr = sqlstr.Replace("'" & reppara.Parametername & "'", reppara.Parametername)
-            MysqlCommand.Parameters.AddWithValue(reppara.Parametername, paramer)
+            MysqlCommand.Parameters.AddWithValue(reppara.Parametername, paramvalue)
         Next
 
         pdfFile = My.Settings.ExportPath & pdfFile & ".pdf"
@@ -248,7 +248,7 @@ Public Class Form1
         mysqlConn.ConnectionString = My.Settings.mysqlConnectionstring
         mysqlConn.Open()
 
-        Dim MysqlTest As New MySql.Data.MySqlClient.MySqlDataAdapter("", mysqlConn)
+        Dim MysqlAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter("", mysqlConn)
 
         MysqlCommand.Connection = mysqlConn
         MysqlCommand.CommandType = CommandType.Text
@@ -259,15 +259,15 @@ Public Class Form1
                 For i As Integer = 0 To sqlarr.Length - 1
                     If sqlarr(i).ToString.Length > 10 Then
                         MysqlCommand.CommandText = sqlarr(i)
-                        MysqlTest.SelectCommand = MysqlCommand
+                        MysqlAdapter.SelectCommand = MysqlCommand
                         ZaehlerStaZ = ZaehlerStaZ + 1
-                        MysqlTest.Fill(MeinDataSet, "Daten_" & ZaehlerStaZ.ToString)
+                        MysqlAdapter.Fill(MeinDataSet, "Daten_" & ZaehlerStaZ.ToString)
                     End If
                 Next
             Else
                 MysqlCommand.CommandText = sqlstr
-                MysqlTest.SelectCommand = MysqlCommand
-                MysqlTest.Fill(MeinDataSet, "Daten")
+                MysqlAdapter.SelectCommand = MysqlCommand
+                MysqlAdapter.Fill(MeinDataSet, "Daten")
             End If
         Finally
             MysqlCommand.Dispose()
@@ -338,7 +338,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Properties_KeyDown(sender As Object, e As KeyEventArgs) Handles Properties.KeyUp
+    Private Sub Properties_KeyUp(sender As Object, e As KeyEventArgs) Handles Properties.KeyUp
         If e.KeyCode <> Keys.None Then
             Button1_Click(sender, e)
         End If
