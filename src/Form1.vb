@@ -73,17 +73,16 @@ Public Class Form1
                 Dim reppara As Reportparameter
                 reppara = ParameterCollection.Item(d)
                 If reppara.Parametertype = "Table" Then
-                    Dim items() As String = reppara.ParameterDefault.ToString.Split(";")
+                    Dim items() As String = reppara.ParameterDefault.Split(";")
 
                     Properties.Item.Add(reppara.Parameterbezeichnung, items(0), False, "Tabellenauswahl", "Tabellenauswahl", True)
                     Properties.Item(Properties.Item.Count - 1).Datasource = items
                     Properties.Item(Properties.Item.Count - 1).IsDropdownResizable = False
-                    Dim ja_nein() As String = {"Ja", "Nein"}
 
                 Else
                     Select Case reppara.ParameterDefault
                         Case "now"
-                            Properties.Item.Add(reppara.Parameterbezeichnung, New Date(Today.Ticks), False, "Parameter", "Datum", True)
+                            Properties.Item.Add(reppara.Parameterbezeichnung, Today, False, "Parameter", "Datum", True)
                         Case Else
                             Dim tmppara As String
                             tmppara = reppara.ParameterDefault
@@ -95,10 +94,10 @@ Public Class Form1
                                 Properties.Item.Add(reppara.Parameterbezeichnung, Year(Now) - 1, False, "Parameter", "Jahreszahl", True)
                             ElseIf tmppara = "firstofcurrentyear" Then
                                 Dim tmpdate As Date = CDate("01.01." & Year(Now).ToString)
-                                Properties.Item.Add(reppara.Parameterbezeichnung, New Date(tmpdate.Ticks), False, "Parameter", "Datum", True)
+                                Properties.Item.Add(reppara.Parameterbezeichnung, tmpdate, False, "Parameter", "Datum", True)
                             ElseIf tmppara = "lastofcurrentyear" Then
                                 Dim tmpdate As Date = CDate("31.12." & Year(Now).ToString)
-                                Properties.Item.Add(reppara.Parameterbezeichnung, New Date(tmpdate.Ticks), False, "Parameter", "Datum", True)
+                                Properties.Item.Add(reppara.Parameterbezeichnung, tmpdate, False, "Parameter", "Datum", True)
                             Else
                                 Properties.Item.Add(reppara.Parameterbezeichnung, tmppara, False, "Parameter", "Text", True)
                             End If
@@ -257,7 +256,7 @@ Public Class Form1
         Try
             If sqlarr.Length > 1 Then
                 For i As Integer = 0 To sqlarr.Length - 1
-                    If sqlarr(i).ToString.Length > 10 Then
+                    If sqlarr(i).Length > 10 Then
                         MysqlCommand.CommandText = sqlarr(i)
                         MysqlAdapter.SelectCommand = MysqlCommand
                         ZaehlerStaZ = ZaehlerStaZ + 1
